@@ -365,7 +365,7 @@ Public Partial Class NIDCardMain
 
                 inDetail = Strings.Left(inDetail, Len(Trim(inDetail)) - 1)
                 Dim emvData() As String
-                emvData = Split(AllEMVData, "#")
+                emvData = Split(inDetail, "#")
 
                 m_txtEMVPAN.Text = emvData(0)
                 m_txtEMVHolderName.Text = emvData(1)
