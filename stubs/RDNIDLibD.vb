@@ -58,7 +58,6 @@ Public Module RDNIDLibD
 
     ' The card's file in the reader of a connected handle, or Nothing.
     Private Function CardFile(obj As Integer, name As String) As String
-        If Not Connected.Contains(obj) Then Return Nothing
         Dim f As String = Path.Combine(Readers(obj), name)
         Return If(File.Exists(f), f, Nothing)
     End Function

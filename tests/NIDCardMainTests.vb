@@ -60,12 +60,11 @@ Public Class NIDCardMainTests
         CType(Field(name), Button).PerformClick()
     End Sub
 
-    Private Function ReadId(text As String) As NIDCardMain
+    Private Sub ReadId(text As String)
         AddReader("ID", "nid.txt", text)
         Start()
         Click("btnReadcard")
-        Return Main
-    End Function
+    End Sub
 
     Private Function Run(method As String, arg As String) As String
         Return GetType(NIDCardMain).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, New Object() {arg})
