@@ -56,7 +56,7 @@ Public Module RDNIDLibD
         Return names.ToArray()
     End Function
 
-    ' The card's file in the reader of a connected handle, or Nothing.
+    ' The named file in the reader of a selected handle, or Nothing.
     Private Function CardFile(obj As Integer, name As String) As String
         Dim f As String = Path.Combine(Readers(obj), name)
         Return If(File.Exists(f), f, Nothing)
@@ -113,8 +113,7 @@ Public Module RDNIDLibD
 
     Public Function connectCardRD(ByVal obj As Integer) As Integer
         If Not Readers.ContainsKey(obj) Then Return NO_READER
-        If Not File.Exists(Path.Combine(Readers(obj), "nid.txt")) AndAlso
-           Not File.Exists(Path.Combine(Readers(obj), "emv.txt")) Then Return NO_CARD
+        If CardFile(obj, "nid.txt") Is Nothing AndAlso CardFile(obj, "emv.txt") Is Nothing Then Return NO_CARD
         Connected.Add(obj)
         Return 0
     End Function
@@ -155,8 +154,8 @@ Public Module RDNIDLibD
     Public Function getRidDD(ByVal obj As Integer, ByVal strID() As Byte) As Integer
         If Not Readers.ContainsKey(obj) Then Return NO_READER
         If Not Connected.Contains(obj) Then Return NOT_CONNECTED
-        Dim f As String = Path.Combine(Readers(obj), "rid.txt")
-        If Not File.Exists(f) Then Return NO_DATA
+        Dim f As String = CardFile(obj, "rid.txt")
+        If f Is Nothing Then Return NO_DATA
         Dim pairs As String() = File.ReadAllText(f).Split(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
         If pairs.Length > MAX_RID_BYTES OrElse pairs.Length > strID.Length Then Return BUFFER_TOO_SMALL
         For i As Integer = 0 To pairs.Length - 1
