@@ -326,6 +326,8 @@ Public Partial Class NIDCardMain
             Return
         End If
 
+        ' A card text that can't be parsed shows its error at ReadError and still releases the card.
+        On Error GoTo ReadError
 
         PhotoReadTime1 = SpeedReadText.Elapsed
         CardDetail = Space(1024)
@@ -400,7 +402,7 @@ Public Partial Class NIDCardMain
                 lblStatus.Text = "Status: Error " + CardType.ToString
             End If
 
-            CardDetail = Strings.Left(CardDetail, Len(Trim(CardDetail)) - 1)
+            CardDetail = Strings.Left(CardDetail, Math.Max(Len(Trim(CardDetail)) - 1, 0))
             AllCardData = Trim(CardDetail)
             If (AllCardData = "") Then
                 lblStatus.Text = "Status: Read Text error"
@@ -452,9 +454,10 @@ Public Partial Class NIDCardMain
                         ' the last one, and then loaded back from that file.
                         RetValue = writeFile(PhotoData, "nidphoto.jpg")
                         If RetValue <> -1 Then
-                            Dim photoStream As New FileStream("nidphoto.jpg", FileMode.Open, FileAccess.Read)
+                            ' The image reads from its stream while it is shown, so the stream
+                            ' is an in-memory copy of the file, left open.
+                            Dim photoStream As New MemoryStream(File.ReadAllBytes("nidphoto.jpg"))
                             m_picPhoto.Image = FromStream(photoStream)
-                            photoStream.Close()
                         End If
                     End If
                     lblStatus.Text = "Status: Ready"
@@ -465,14 +468,21 @@ Public Partial Class NIDCardMain
             End If
         End If
 
-' Reached by the EMV, error and ID card paths alike; the card is disconnected before the reader is
-' deselected.
+' Reached by the EMV, error and ID card paths alike, and from ReadError; the card is disconnected
+' before the reader is deselected.
 CloseCard:
+        On Error GoTo 0
         RetValue = disconnectCardRD(CardObj)
         RetValue = deselectReaderRD(CardObj)
 
 
         ReadingFg = False
+        Exit Sub
+
+ReadError:
+        lblStatus.Text = "Status: Error " + Err.Description
+        MessageBox.Show("Error: " + Err.Description, Me.ProductName)
+        Resume CloseCard
     End Sub
 
     ''' <summary>

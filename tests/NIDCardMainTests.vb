@@ -212,6 +212,16 @@ Public Class NIDCardMainTests
     End Sub
 
     <Fact>
+    Public Sub CardTextWithTooFewFieldsShowsErrorAndNextReadRuns()
+        ReadId("1234567890123#นาง")
+        Assert.Equal("Status: Error Index was outside the bounds of the array.", Field("lblStatus").Text)
+        Assert.Equal(1, Messages)
+        File.WriteAllText(Path.Combine(Readers, "ID", "nid.txt"), IdText)
+        Click("btnReadcard")
+        Assert.Equal("Mrs. Somsri  Meesuk", Field("m_txtFullNameE").Text)
+    End Sub
+
+    <Fact>
     Public Sub WriteFileReturnsMinusOneWhenFileCannotBeWritten()
         Start()
         Assert.Equal(-1, Main.writeFile("data", Path.Combine(Readers, "missing", "x.jpg")))
