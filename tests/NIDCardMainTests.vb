@@ -216,7 +216,7 @@ Public Class NIDCardMainTests
         ReadId("1234567890123#นาง")
         Assert.Equal("Status: Error Index was outside the bounds of the array.", Field("lblStatus").Text)
         Assert.Equal(1, Messages)
-        File.WriteAllText(Path.Combine(Readers, "ID", "nid.txt"), IdText)
+        AddReader("ID", "nid.txt", IdText)
         Click("btnReadcard")
         Assert.Equal("Mrs. Somsri  Meesuk", Field("m_txtFullNameE").Text)
     End Sub
