@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Drawing.Image
-Imports System.IO.StreamReader
 
 Public Partial Class NIDCardMain
     ''' <summary>
@@ -63,7 +62,6 @@ Public Partial Class NIDCardMain
         yy = d.Substring(2, 2)
 
         Dim sm As String
-        sm = "-"
         If (yy = "00") Then
             sm = "-"
         Else
@@ -164,9 +162,7 @@ Public Partial Class NIDCardMain
     End Function
 
     Public Function ListReaderName()
-        Dim ReaderNameList As String()
         Dim buflen As Integer
-        Dim ItemS As String
 
         m_ListReaderCard.Items.Clear()
         m_ListReaderCard.Text = Nothing
@@ -176,8 +172,6 @@ Public Partial Class NIDCardMain
         ReaderNameString = Space(2048)
         buflen = Len(ReaderNameString)
         ReaderNum = getReaderListRD(ReaderNameString, buflen)
-
-        ItemS = Trim$(ReaderNameString)
 
         If (ReaderNum > 0) Then
             ReaderNameString = ReaderNameString + ";"
@@ -277,8 +271,6 @@ Public Partial Class NIDCardMain
     Private Sub btnReadcard_Click(sender As Object, e As EventArgs) Handles btnReadcard.Click
         Dim CardType As Integer
         Dim CardDetail As String
-        Dim i As Integer
-        Dim j As Integer
         Dim PhotoReadTime As TimeSpan
         Dim PhotoReadTime1 As TimeSpan
         Dim PhotoReadTime2 As TimeSpan
@@ -356,7 +348,6 @@ Public Partial Class NIDCardMain
             ' Subtracts the time up to the end of the ID text attempt, e.g. 0.90 s total minus
             ' (0.10 + 0.30) s gives 0.50 s for the EMV read.
             Dim PhotoEMVTime As TimeSpan = SpeedReadText.Elapsed - (PhotoReadTime1 + PhotoReadTime)
-            Dim AllEMVData As String = Trim(inDetail)
 
             If (EMVRet <> 0) Then
                 lblStatus.Text = "Status: Error " + EMVRet.ToString
@@ -490,7 +481,6 @@ ReadError:
     ''' negative results are errors.
     ''' </summary>
     Private Sub btngetReaderID_Click(sender As Object, e As EventArgs) Handles btngetReaderID.Click
-        Dim CardType As Integer
         Dim MetaData(30) As Byte
         m_txtReaderID.Text = ""
         lbl_Time.Text = ""
@@ -523,9 +513,8 @@ ReadError:
 
                 ReaderID = Join(ByteArray)
                 ReaderID = Trim(ReaderID)
-                ReaderID = ReaderID
                 m_txtReaderID.Text = ReaderID
-                CardType = deselectReaderRD(CardObj)
+                deselectReaderRD(CardObj)
                 lblStatus.Text = "Status: Ready"
             End If
 
@@ -551,17 +540,16 @@ ReadError:
 
                     ReaderID = Join(ByteArray)
                     ReaderID = Trim(ReaderID)
-                    ReaderID = ReaderID
                     m_txtReaderID.Text = ReaderID
                     ' Both the connected card and the reader are released after the retry
                     ' succeeds.
                     disconnectCardRD(CardObj)
-                    CardType = deselectReaderRD(CardObj)
+                    deselectReaderRD(CardObj)
                     lblStatus.Text = "Status: Ready"
                 End If
             Else
                 disconnectCardRD(CardObj)
-                CardType = deselectReaderRD(CardObj)
+                deselectReaderRD(CardObj)
                 m_txtReaderID.Text = "Error: " + dataLen.ToString
                 lblStatus.Text = "Status: Error " + dataLen.ToString
                 MessageBox.Show("Error: " + dataLen.ToString, Me.ProductName)
@@ -570,7 +558,7 @@ ReadError:
             End If
 
         Else
-            CardType = deselectReaderRD(CardObj)
+            deselectReaderRD(CardObj)
             m_txtReaderID.Text = "Error: " + dataLen.ToString
             lblStatus.Text = "Status: Error " + dataLen.ToString
             MessageBox.Show("Error: " + dataLen.ToString, Me.ProductName)
