@@ -137,7 +137,7 @@ Public Partial Class NIDCardMain
     ''' <summary>
     ''' Refresh makes the cleared fields show before the blocking card calls start.
     ''' </summary>
-    Private Function clearScreen()
+    Private Sub clearScreen()
         m_txtID.Text = ""
         m_txtFullNameT.Text = ""
         m_txtFullNameE.Text = ""
@@ -159,9 +159,9 @@ Public Partial Class NIDCardMain
 
         Me.Refresh()
 
-    End Function
+    End Sub
 
-    Public Function ListReaderName()
+    Public Sub ListReaderName()
         Dim buflen As Integer
 
         m_ListReaderCard.Items.Clear()
@@ -186,7 +186,7 @@ Public Partial Class NIDCardMain
             Next
             m_ListReaderCard.SelectedIndex = 0
         End If
-    End Function
+    End Sub
 
     Private Sub NIDCardMain_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim i As Integer
