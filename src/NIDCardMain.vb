@@ -271,9 +271,9 @@ Public Partial Class NIDCardMain
     Private Sub btnReadcard_Click(sender As Object, e As EventArgs) Handles btnReadcard.Click
         Dim CardType As Integer
         Dim CardDetail As String
-        Dim PhotoReadTime As TimeSpan
-        Dim PhotoReadTime1 As TimeSpan
-        Dim PhotoReadTime2 As TimeSpan
+        Dim TextReadTime As TimeSpan
+        Dim TextReadStart As TimeSpan
+        Dim TextReadEnd As TimeSpan
 
         lblStatus.Text = "Status: Reading..."
         lbl_Time.Text = ""
@@ -321,13 +321,13 @@ Public Partial Class NIDCardMain
         ' A card text that can't be parsed shows its error at ReadError and still releases the card.
         On Error GoTo ReadError
 
-        PhotoReadTime1 = SpeedReadText.Elapsed
+        TextReadStart = SpeedReadText.Elapsed
         CardDetail = Space(1024)
         ' Returns 0 for an ID card and -7 for an EMV card; any other value is shown as an error.
         CardType = getNIDTextRD(CardObj, CardDetail, 0)
-        PhotoReadTime2 = SpeedReadText.Elapsed
+        TextReadEnd = SpeedReadText.Elapsed
 
-        PhotoReadTime = PhotoReadTime2 - PhotoReadTime1
+        TextReadTime = TextReadEnd - TextReadStart
 
 
         If CardType = -7 Then ' found EMV
@@ -347,7 +347,7 @@ Public Partial Class NIDCardMain
 
             ' Subtracts the time up to the end of the ID text attempt, e.g. 0.90 s total minus
             ' (0.10 + 0.30) s gives 0.50 s for the EMV read.
-            Dim PhotoEMVTime As TimeSpan = SpeedReadText.Elapsed - (PhotoReadTime1 + PhotoReadTime)
+            Dim EMVReadTime As TimeSpan = SpeedReadText.Elapsed - (TextReadStart + TextReadTime)
 
             If (EMVRet <> 0) Then
                 lblStatus.Text = "Status: Error " + EMVRet.ToString
@@ -368,7 +368,7 @@ Public Partial Class NIDCardMain
                 ''''''''' End EMV card
 
                 lblStatus.Text = "Status: Ready"
-                lbl_Time.Text = String.Format("Read EMV: {0} s", PhotoEMVTime.TotalSeconds.ToString("f2"))
+                lbl_Time.Text = String.Format("Read EMV: {0} s", EMVReadTime.TotalSeconds.ToString("f2"))
             End If
         ElseIf ((CardType <> 0)) Then
             ''''''''' Other card
