@@ -370,7 +370,7 @@ Public Partial Class NIDCardMain
                 lblStatus.Text = "Status: Ready"
                 lbl_Time.Text = String.Format("Read EMV: {0} s", EMVReadTime.TotalSeconds.ToString("f2"))
             End If
-        ElseIf ((CardType <> 0)) Then
+        ElseIf (CardType <> 0) Then
             ''''''''' Other card
             SpeedReadText.Stop()
             SpeedReadAll.Stop()
